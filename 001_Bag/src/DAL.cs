@@ -18,7 +18,7 @@ namespace Bag
         public void Update(string p1, string p2, string p3, string p4, string p5, string model)
         {
             OleDbConnection connection = this.SetConnection();
-            OleDbCommand command = new OleDbCommand("UPDATE [bags] SET P1 = ?, P2 = ?, P3 = ?, P4 = ?, P5 = ? WHERE model LIKE ?", connection);
+            OleDbCommand command = new OleDbCommand("UPDATE [bags] SET P1 = ?, P2 = ?, P3 = ?, P4 = ?, P5 = ? WHERE model = ?", connection);
             command.Parameters.AddWithValue("@P1", p1);
             command.Parameters.AddWithValue("@P2", p2);
             command.Parameters.AddWithValue("@P3", p3);
@@ -26,18 +26,30 @@ namespace Bag
             command.Parameters.AddWithValue("@P5", p5);
             command.Parameters.AddWithValue("@Name", model);
             connection.Open();
-            command.ExecuteNonQuery();
-            connection.Close();
+            try
+            {
+                command.ExecuteNonQuery();
+            }
+            finally
+            {
+                connection.Close();
+            }
         }
 
         public void Delete(string model)
         {
             OleDbConnection connection = this.SetConnection();
-            OleDbCommand command = new OleDbCommand("DELETE FROM [bags] WHERE model LIKE ?", connection);
+            OleDbCommand command = new OleDbCommand("DELETE FROM [bags] WHERE model = ?", connection);
             command.Parameters.AddWithValue("@Name", model);
             connection.Open();
-            command.ExecuteNonQuery();
-            connection.Close();
+            try
+            {
+                command.ExecuteNonQuery();
+            }
+            finally
+            {
+                connection.Close();
+            }
         }
     }
 }

@@ -37,14 +37,18 @@ namespace Bag
                 try
                 {
                     // If no model is selected, SelectedItem is null and this line throws. The
-                    // catch below turns that into the "select a model" message, and no update is
-                    // sent.
+                    // first catch below turns that into the "select a model" message, and no update
+                    // is sent. Any other failure gets the general error message.
                     this.dalobj.Update(this.txtP1.Text, this.txtP2.Text, this.txtP3.Text, this.txtP4.Text, this.txtP5.Text, this.lstModels.SelectedItem.ToString());
                     MessageBox.Show("تغييرات انجام شد", "موفقيت", MessageBoxButtons.OK, MessageBoxIcon.None);
                 }
-                catch
+                catch (NullReferenceException)
                 {
                     MessageBox.Show("مدلي را انتخاب كنيد", "خطا", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                }
+                catch
+                {
+                    MessageBox.Show("مشكلي به وجود آمد، دوباره تلاش كنيد", "خطا", MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 }
             }
         }
@@ -104,12 +108,12 @@ namespace Bag
             {
                 return;
             }
+            System.Data.OleDb.OleDbConnection connection = this.dalobj.SetConnection();
             try
             {
                 // The displayed item text is the key used by every query, update and delete on
                 // this form.
                 this.lblName.Text = this.lstModels.SelectedItem.ToString();
-                System.Data.OleDb.OleDbConnection connection = this.dalobj.SetConnection();
                 // The model name is bound as a LIKE pattern, so any % or _ in a saved name acts as
                 // a wildcard. The name can then match more than one row, and each reader below
                 // shows only the first matching row.
@@ -178,20 +182,23 @@ namespace Bag
                 {
                     this.txtP5.Text = "";
                 }
-                connection.Close();
             }
             catch
             {
                 MessageBox.Show("مشكلي به وجود آمد، دوباره تلاش كنيد", "خطا", MessageBoxButtons.OK, MessageBoxIcon.Hand);
             }
+            finally
+            {
+                connection.Close();
+            }
         }
 
         private void txtP1_KeyPress(object sender, KeyPressEventArgs e)
         {
-            // Any key whose character is not a digit is swallowed, including Backspace.
+            // Any key whose character is not a digit is swallowed, except Backspace.
             // char.IsDigit also accepts non-Latin decimal digits, such as Persian ones, so those
             // can be typed into the box.
-            if (!char.IsDigit(e.KeyChar))
+            if (!char.IsDigit(e.KeyChar) && e.KeyChar != '\b')
             {
                 e.Handled = true;
             }
@@ -199,7 +206,7 @@ namespace Bag
 
         private void txtP2_KeyPress(object sender, KeyPressEventArgs e)
         {
-            if (!char.IsDigit(e.KeyChar))
+            if (!char.IsDigit(e.KeyChar) && e.KeyChar != '\b')
             {
                 e.Handled = true;
             }
@@ -207,7 +214,7 @@ namespace Bag
 
         private void txtP3_KeyPress(object sender, KeyPressEventArgs e)
         {
-            if (!char.IsDigit(e.KeyChar))
+            if (!char.IsDigit(e.KeyChar) && e.KeyChar != '\b')
             {
                 e.Handled = true;
             }
@@ -215,7 +222,7 @@ namespace Bag
 
         private void txtP4_KeyPress(object sender, KeyPressEventArgs e)
         {
-            if (!char.IsDigit(e.KeyChar))
+            if (!char.IsDigit(e.KeyChar) && e.KeyChar != '\b')
             {
                 e.Handled = true;
             }
@@ -223,7 +230,7 @@ namespace Bag
 
         private void txtP5_KeyPress(object sender, KeyPressEventArgs e)
         {
-            if (!char.IsDigit(e.KeyChar))
+            if (!char.IsDigit(e.KeyChar) && e.KeyChar != '\b')
             {
                 e.Handled = true;
             }

@@ -139,10 +139,13 @@ namespace Bag.Tests
         public void DeleteAnsweredYes_RemovesModelAndReloadsList()
         {
             this.Start();
-            this.Find<ListBox>("lstModels").SelectedIndex = 0;
+            // The underscore is part of the name, not a wildcard that also matches Model A.
+            this.Sql("INSERT INTO [bags] VALUES ('Model_A', 7, 7, 7, 7, 7)");
+            this.form.RefreshList();
+            this.Find<ListBox>("lstModels").SelectedIndex = 2;
             Assert.Equal(new[] { "تاييد حذف" }, Answering("Yes", this.Find<Button>("btnDelete").PerformClick));
-            Assert.Equal("Model B,10,20,30,40,50", this.Rows());
-            Assert.Equal(new object[] { "Model B" }, this.Find<ListBox>("lstModels").Items.Cast<object>());
+            Assert.Equal("Model A,1,2,3,4,5;Model B,10,20,30,40,50", this.Rows());
+            Assert.Equal(new object[] { "Model A", "Model B" }, this.Find<ListBox>("lstModels").Items.Cast<object>());
             Assert.Equal("", this.Find<TextBox>("txtP1").Text);
         }
 
@@ -167,7 +170,7 @@ namespace Bag.Tests
                 {
                     KeyPressEventArgs press = new KeyPressEventArgs(key);
                     onKeyPress.Invoke(this.Find<TextBox>(name), new object[] { press });
-                    Assert.Equal(key != '7', press.Handled);
+                    Assert.Equal(key == 'a', press.Handled);
                 }
             }
         }

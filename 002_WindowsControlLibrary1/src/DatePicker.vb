@@ -1,5 +1,6 @@
 Public Class DatePicker
-    Dim GlobalD, GlobalM, GlobalY, GlobalW As Integer
+    Dim GlobalD As Integer = 1, GlobalM As Integer = 1, GlobalY As Integer = 1301, GlobalW As Integer
+    Dim V_Automatic_Date_Set As Boolean = True
     Function CheckDateValues()
         ' Changing the year or month can leave the day past the new month's end, so it is clamped
         ' again before the text is rewritten.
@@ -170,7 +171,7 @@ Public Class DatePicker
                 Top = Top + sourceCon.Height - sourceCon.ClientRectangle.Height - 2
             End If
             sourceCon = sourceCon.Parent
-        Loop While sourceCon IsNot Nothing Or count > 15
+        Loop While sourceCon IsNot Nothing And count <= 15
         Left += Me.Left
         Top += Me.Height + Me.Top
         ' Keeps the popup above the bottom of the primary screen's working area.
@@ -179,8 +180,9 @@ Public Class DatePicker
         PerToday.Top = Top
         PerToday.Width = Me.Width
         PerToday.SetUC(Me)
-        PerToday.StartOpen(GlobalY, GlobalM, GlobalD)
+        ' The grid is filled once shown: making its window moves the current cell to the first one.
         PerToday.Show()
+        PerToday.StartOpen(GlobalY, GlobalM, GlobalD)
         PerToday.TopMost = True
     End Function
 

@@ -1,6 +1,5 @@
 Module Module1
     Public V_DateValue As String
-    Public V_Automatic_Date_Set As Boolean = True
 
     ' get days in each month
     Public Function MaxDaysInMonth(ByVal Y As Integer, ByVal M As Byte) As Byte

@@ -78,6 +78,7 @@ Public Class PersianDatePickerForm
             End If
 
             If SelectedDay = DayCounter Then
+                DateGrid.CurrentCell = DateGrid.Rows(RowCounter).Cells(WeekDayNumber)
                 DateGrid.Rows(RowCounter).Cells(WeekDayNumber).Selected = True
             End If
 
@@ -141,7 +142,7 @@ Public Class PersianDatePickerForm
     End Sub
 
     Private Sub DateGrid_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DateGrid.CellClick
-        DoSelectDate()
+        If e.RowIndex >= 0 Then DoSelectDate()
     End Sub
 
     Private Sub DateGrid_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DateGrid.MouseWheel

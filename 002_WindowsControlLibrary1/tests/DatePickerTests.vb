@@ -46,8 +46,10 @@ Public Class DatePickerTests
 
     <Fact>
     Public Sub Load_ShowsTodayUnderYearRules()
-        ' Whether Load sets today's date is one flag for the whole library; a text that fails to
-        ' parse sets it again, as it stands before any control has loaded.
+        ' Each control on the form sets today's date at Load; a text that fails to parse leaves
+        ' that to Load as well.
+        Dim second As New DatePicker With {.Top = 80}
+        host.Controls.Add(second)
         picker.VDate = "no date"
         host.Show()
         Dim calendar As New PersianCalendar
@@ -55,6 +57,7 @@ Public Class DatePickerTests
         Dim month = calendar.GetMonth(Today)
         Dim day = Math.Min(calendar.GetDayOfMonth(Today), calendar.GetDaysInMonth(year, month))
         Assert.Equal(String.Format("{0}/{1:00}/{2:00}", year, month, day), Find(Of TextBox)(picker, "TDate").Text)
+        Assert.Equal(Find(Of TextBox)(picker, "TDate").Text, Find(Of TextBox)(second, "TDate").Text)
     End Sub
 
     <Fact>
@@ -84,6 +87,9 @@ Public Class DatePickerTests
 
     <Fact>
     Public Sub HostProperties_SetAndClampTheDate()
+        ' Before Load and any date, the control holds the least date its rules give.
+        picker.VMonth = 12
+        Assert.Equal("1301/12/01", picker.VDate)
         picker.VDate = "1399/12/30"
         picker.VYear = 1400
         Assert.Equal("1400/12/29", Find(Of TextBox)(picker, "TDate").Text)
@@ -150,11 +156,10 @@ Public Class DatePickerTests
         Assert.True(grid.IsDisposed)
         Assert.Equal("1399/12/02", Find(Of TextBox)(picker, "TDate").Text)
 
-        ' Enter picks the current day as well.
-        grid = OpenGrid("1399/12/15")
-        Find(Of DataGridView)(grid, "DateGrid").CurrentCell = Cell(grid, 5, 0)
+        ' Enter picks the current day as well, which is the control's day when the grid opens.
+        grid = OpenGrid("1399/9/24")
         Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-        Assert.Equal("1399/12/30", picker.VDate)
+        Assert.Equal("1399/09/24", picker.VDate)
     End Sub
 
 End Class
