@@ -4,7 +4,6 @@ namespace Bag
 {
     public class DAL
     {
-        // Methods
         public OleDbConnection SetConnection()
         {
             return new OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\\Bag.mdb");

@@ -6,7 +6,6 @@ namespace Bag
 {
     public partial class frm_edit : Form
     {
-        // Fields
         private Button btnDelete;
         private Button btnEdit;
         private IContainer components = null;
@@ -29,7 +28,6 @@ namespace Bag
         private TextBox txtP4;
         private TextBox txtP5;
 
-        // Methods
         protected override void Dispose(bool disposing)
         {
             if (disposing && (components != null))

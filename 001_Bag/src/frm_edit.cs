@@ -1,15 +1,14 @@
 using System;
 using System.Data;
+using System.Data.OleDb;
 using System.Windows.Forms;
 
 namespace Bag
 {
     public partial class frm_edit : Form
     {
-        // Fields
         DAL dalobj = new DAL();
 
-        // Methods
         public frm_edit()
         {
             this.InitializeComponent();
@@ -91,7 +90,7 @@ namespace Bag
             this.txtP5.Clear();
             this.lstModels.Items.Clear();
             DataTable dataTable = new DataTable();
-            new System.Data.OleDb.OleDbDataAdapter(this.dalobj.ListBoxItems()).Fill(dataTable);
+            new OleDbDataAdapter(this.dalobj.ListBoxItems()).Fill(dataTable);
             foreach (DataRow row in dataTable.Rows)
             {
                 // Only the first column of whatever ListBoxItems selects is used. Its text becomes
@@ -108,7 +107,7 @@ namespace Bag
             {
                 return;
             }
-            System.Data.OleDb.OleDbConnection connection = this.dalobj.SetConnection();
+            OleDbConnection connection = this.dalobj.SetConnection();
             try
             {
                 // The displayed item text is the key used by every query, update and delete on
@@ -117,17 +116,12 @@ namespace Bag
                 // The model name is bound as a LIKE pattern, so any % or _ in a saved name acts as
                 // a wildcard. The name can then match more than one row, and each reader below
                 // shows only the first matching row.
-                string cmdText = "SELECT P1 FROM [bags] WHERE model LIKE ?";
-                string str2 = "SELECT P2 FROM [bags] WHERE model LIKE ?";
-                string str3 = "SELECT P3 FROM [bags] WHERE model LIKE ?";
-                string str4 = "SELECT P4 FROM [bags] WHERE model LIKE ?";
-                string str5 = "SELECT P5 FROM [bags] WHERE model LIKE ?";
-                System.Data.OleDb.OleDbCommand command = new System.Data.OleDb.OleDbCommand(cmdText, connection);
-                System.Data.OleDb.OleDbCommand command2 = new System.Data.OleDb.OleDbCommand(str2, connection);
-                System.Data.OleDb.OleDbCommand command3 = new System.Data.OleDb.OleDbCommand(str3, connection);
-                System.Data.OleDb.OleDbCommand command4 = new System.Data.OleDb.OleDbCommand(str4, connection);
-                System.Data.OleDb.OleDbCommand command5 = new System.Data.OleDb.OleDbCommand(str5, connection);
-                command.Parameters.AddWithValue("@Name", this.lstModels.SelectedItem.ToString());
+                OleDbCommand command1 = new OleDbCommand("SELECT P1 FROM [bags] WHERE model LIKE ?", connection);
+                OleDbCommand command2 = new OleDbCommand("SELECT P2 FROM [bags] WHERE model LIKE ?", connection);
+                OleDbCommand command3 = new OleDbCommand("SELECT P3 FROM [bags] WHERE model LIKE ?", connection);
+                OleDbCommand command4 = new OleDbCommand("SELECT P4 FROM [bags] WHERE model LIKE ?", connection);
+                OleDbCommand command5 = new OleDbCommand("SELECT P5 FROM [bags] WHERE model LIKE ?", connection);
+                command1.Parameters.AddWithValue("@Name", this.lstModels.SelectedItem.ToString());
                 command2.Parameters.AddWithValue("@Name", this.lstModels.SelectedItem.ToString());
                 command3.Parameters.AddWithValue("@Name", this.lstModels.SelectedItem.ToString());
                 command4.Parameters.AddWithValue("@Name", this.lstModels.SelectedItem.ToString());
@@ -135,16 +129,16 @@ namespace Bag
                 connection.Open();
                 // All five readers are opened on the one connection before any of them is read.
                 // Each reader fetches a single price column for the same model.
-                System.Data.OleDb.OleDbDataReader reader = command.ExecuteReader();
-                System.Data.OleDb.OleDbDataReader reader2 = command2.ExecuteReader();
-                System.Data.OleDb.OleDbDataReader reader3 = command3.ExecuteReader();
-                System.Data.OleDb.OleDbDataReader reader4 = command4.ExecuteReader();
-                System.Data.OleDb.OleDbDataReader reader5 = command5.ExecuteReader();
+                OleDbDataReader reader1 = command1.ExecuteReader();
+                OleDbDataReader reader2 = command2.ExecuteReader();
+                OleDbDataReader reader3 = command3.ExecuteReader();
+                OleDbDataReader reader4 = command4.ExecuteReader();
+                OleDbDataReader reader5 = command5.ExecuteReader();
                 // If the query returns no row, the box is set to an empty string. This way a price
                 // from the previously selected model is never left showing.
-                if (reader.Read())
+                if (reader1.Read())
                 {
-                    this.txtP1.Text = reader["P1"].ToString();
+                    this.txtP1.Text = reader1["P1"].ToString();
                 }
                 else
                 {
