@@ -95,7 +95,7 @@ Public Class DatePicker
                 SlashPos1 = CByte(Value.IndexOf("/"))
                 SlashPos2 = CByte(Value.IndexOf("/", SlashPos1 + 1))
                 ' Val gives 0 for non-numeric text, so a bad year falls through to 1301 below.
-                GlobalY = CInt(Val(Microsoft.VisualBasic.Left(Value, CInt(SlashPos1))))
+                GlobalY = CInt(Val(Microsoft.VisualBasic.Left(Value, SlashPos1)))
 
                 If GlobalY > 1300 And GlobalY <= 1400 Then
                     GlobalY = GlobalY
@@ -126,7 +126,7 @@ Public Class DatePicker
 
                 End If
                 ' Year and month must already be set here, because the day limit depends on both.
-                GlobalD = CInt(Val(Microsoft.VisualBasic.Right(Value, Value.Length - CInt(SlashPos2) - 1)))
+                GlobalD = CInt(Val(Microsoft.VisualBasic.Right(Value, Value.Length - SlashPos2 - 1)))
                 If GlobalD > 0 And GlobalD <= MaxDaysInMonth(GlobalY, GlobalM) Then
                     GlobalD = GlobalD
                 Else
@@ -147,17 +147,17 @@ Public Class DatePicker
             End Try
         End Set
     End Property
-    Function [Has_Focus]() As Boolean
+    Function Has_Focus() As Boolean
         Return Me.Focused
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BDown.Click
+    Private Sub BDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BDown.Click
         ShowPopup()
     End Sub
 
     Function ShowPopup()
         Dim count As Integer
-        Dim PerToday As New PersianDatePickerForm
+        Dim Popup As New PersianDatePickerForm
         Dim Left, Top As Integer
         Dim sourceCon As Object = Me.Parent
         ' Adds up the parent offsets to get screen coordinates. For a Form, the border and title
@@ -175,15 +175,15 @@ Public Class DatePicker
         Left += Me.Left
         Top += Me.Height + Me.Top
         ' Keeps the popup above the bottom of the primary screen's working area.
-        If Top > Screen.PrimaryScreen.WorkingArea.Height - PerToday.Height Then Top = Screen.PrimaryScreen.WorkingArea.Height - PerToday.Height
-        PerToday.Left = Left
-        PerToday.Top = Top
-        PerToday.Width = Me.Width
-        PerToday.SetUC(Me)
+        If Top > Screen.PrimaryScreen.WorkingArea.Height - Popup.Height Then Top = Screen.PrimaryScreen.WorkingArea.Height - Popup.Height
+        Popup.Left = Left
+        Popup.Top = Top
+        Popup.Width = Me.Width
+        Popup.SetUC(Me)
         ' The grid is filled once shown: making its window moves the current cell to the first one.
-        PerToday.Show()
-        PerToday.StartOpen(GlobalY, GlobalM, GlobalD)
-        PerToday.TopMost = True
+        Popup.Show()
+        Popup.StartOpen(GlobalY, GlobalM, GlobalD)
+        Popup.TopMost = True
     End Function
 
 

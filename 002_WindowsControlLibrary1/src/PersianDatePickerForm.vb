@@ -54,7 +54,7 @@ Public Class PersianDatePickerForm
     Public Function FillGrid(ByVal FirstDay_WeekDayNumber As Short, ByVal MonthDays As Short, ByVal Month As Integer, ByVal SelectedDay As Integer)
         '----------------------------------------------------------------------------
         Dim WeekDayNumber As Integer
-        Dim FirstDay_WeekDayNum As Integer
+        Dim TodayYear As Integer
         'add 1 to start from sat
         WeekDayNumber = (FirstDay_WeekDayNumber + 1) Mod 7
         Dim RowCounter As Integer = 0
@@ -93,17 +93,15 @@ Public Class PersianDatePickerForm
         '-- Today Caption
         Dim PC As New Globalization.PersianCalendar
         Dim Today1 As Date = Today.Date
-        ' From here on, FirstDay_WeekDayNum holds today's Persian year and Month holds today's
-        ' month.
-        FirstDay_WeekDayNum = PC.GetYear(Today1)
-        Month = PC.GetMonth(Today1)
-        Dim R As Integer = PC.GetDayOfMonth(Today1)
+        TodayYear = PC.GetYear(Today1)
+        Dim TodayMonth As Integer = PC.GetMonth(Today1)
+        Dim TodayDay As Integer = PC.GetDayOfMonth(Today1)
 
-        If (12 - MonthPicker.SelectedIndex = Month) And (Me.YearPicker.Value = FirstDay_WeekDayNum) Then
-            ' Day 1 on Saturday (DayOfWeek 6, column 0) with R = 10 gives column (6+10) mod 7 = 2
-            ' and row (0+9)\7 = 1.
-            WeekDayNumber = (FirstDay_WeekDayNumber + R) Mod 7
-            RowCounter = ((FirstDay_WeekDayNumber + 1) Mod 7 + R - 1) \ 7
+        If (12 - MonthPicker.SelectedIndex = TodayMonth) And (Me.YearPicker.Value = TodayYear) Then
+            ' Day 1 on Saturday (DayOfWeek 6, column 0) with TodayDay = 10 gives column
+            ' (6+10) mod 7 = 2 and row (0+9)\7 = 1.
+            WeekDayNumber = (FirstDay_WeekDayNumber + TodayDay) Mod 7
+            RowCounter = ((FirstDay_WeekDayNumber + 1) Mod 7 + TodayDay - 1) \ 7
             DateGrid.Rows(RowCounter).Cells(WeekDayNumber).Style.BackColor = Color.LightBlue
             DateGrid.Rows(RowCounter).Cells(WeekDayNumber).Style.SelectionBackColor = Color.DarkBlue
             DateGrid.Rows(RowCounter).Cells(WeekDayNumber).Style.SelectionForeColor = Color.White
@@ -166,19 +164,17 @@ Public Class PersianDatePickerForm
     End Sub
 
     Private Sub MonthPicker_SelectedItemChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MonthPicker.SelectedItemChanged
-        Dim FirstDay_WeekDayNumber As Date
-        Dim Firstday_WeekDayNum As Object
+        Dim FirstDay As Date
         Dim PC As New Globalization.PersianCalendar
 
         ' Index is -1 while no item is selected yet.
         If MonthPicker.SelectedIndex < 0 Then Exit Sub
 
-        FirstDay_WeekDayNumber = PC.ToDateTime(YearPicker.Value, 12 - MonthPicker.SelectedIndex, 1, 0, 0, 0, 0)
-        Firstday_WeekDayNum = FirstDay_WeekDayNumber.DayOfWeek
+        FirstDay = PC.ToDateTime(YearPicker.Value, 12 - MonthPicker.SelectedIndex, 1, 0, 0, 0, 0)
         ' TempD keeps the chosen day across month changes. If the new month is shorter, no cell
         ' gets selected.
         LockDayChanges = True
-        Call FillGrid(Firstday_WeekDayNum, MaxDaysInMonth(YearPicker.Value, 12 - MonthPicker.SelectedIndex), 12 - MonthPicker.SelectedIndex, TempD)
+        Call FillGrid(FirstDay.DayOfWeek, MaxDaysInMonth(YearPicker.Value, 12 - MonthPicker.SelectedIndex), 12 - MonthPicker.SelectedIndex, TempD)
         LockDayChanges = False
     End Sub
 
